@@ -195,7 +195,9 @@ Public Class Form3
     ''' read returns "n" and counts as a beat.
     ''' </summary>
     Public Function ReceiveSerialData() As String
-        Dim dolazno As String = seriski.ReadExisting()
+        ' Under Mono, ReadExisting on an empty port waits up to ReadTimeout for data, which would
+        ' hold up every timer; so the port is read only when something has arrived.
+        Dim dolazno As String = If(seriski.BytesToRead > 0, seriski.ReadExisting(), "")
         If dolazno = sve Then
             Return "D"
         Else
