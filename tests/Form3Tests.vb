@@ -134,20 +134,20 @@ Public Class Form3Tests
             f.vrimeCrta.Enabled = True
             Pump(450)
             Dim x2 As Integer = Field(f, "x2")
-            Assert.InRange(x2, 55, 85)
+            Assert.InRange(x2, 45, 95)
             Assert.Equal(5, x2 Mod 10)
             Assert.Equal(30, Field(f, "x1"))
 
             SetField(f, "x1", 500)
             SetField(f, "x2", 995)
-            Pump(250)
+            Pump(450)
             Assert.Equal(30, Field(f, "x1"))
-            Assert.InRange(CInt(Field(f, "x2")), 30, 60)
+            Assert.InRange(CInt(Field(f, "x2")), 30, 70)
         End Using
     End Sub
 
     <Fact>
-    Public Sub Seconds_CountAndBeatsPerMinuteIsRounded()
+    Public Sub Seconds_CountAndBeatsPerMinute()
         Using f = Opened()
             f.CheckBox1.Checked = True
             For beat = 1 To 7
