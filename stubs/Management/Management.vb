@@ -60,12 +60,7 @@ Namespace System.Management
             If Not parsed.Groups(2).Success Then Return devices.ToArray()
 
             Dim pattern = LikePattern(parsed.Groups(4).Value)
-            Dim matching As New List(Of ManagementObject)
-            For Each device In devices
-                Dim value = device(parsed.Groups(3).Value)
-                If value IsNot Nothing AndAlso pattern.IsMatch(value.ToString()) Then matching.Add(device)
-            Next
-            Return matching.ToArray()
+            Return devices.FindAll(Function(device) pattern.IsMatch(device(parsed.Groups(3).Value).ToString())).ToArray()
         End Function
 
         ' WQL LIKE: % any run of characters, _ one character, [...] a set or range ([^...] none of
