@@ -185,15 +185,13 @@ Public Class Form3Tests
         Process.Start("chmod", "+x mbedWinSerial_16466.exe").WaitForExit()
         Try
             Using f = Opened()
-                Assert.StartsWith("Instalirati ćete upravljački program", ClickExpectingMessage(Sub() Handler(f, "LinkLabel1_LinkClicked", New LinkLabelLinkClickedEventArgs(f.LinkLabel1.Links(0)))))
-                Dim waited = Stopwatch.StartNew()
-                Do Until File.Exists("installer-ran") OrElse waited.ElapsedMilliseconds > 5000
-                    Thread.Sleep(50)
-                Loop
+                Dim clickLink As Action = Sub() Handler(f, "LinkLabel1_LinkClicked", New LinkLabelLinkClickedEventArgs(f.LinkLabel1.Links(0)))
+                Assert.StartsWith("Instalirati ćete upravljački program", ClickExpectingMessage(clickLink))
+                WaitUntil(Function() File.Exists("installer-ran"))
                 Assert.True(File.Exists("installer-ran"))
 
                 File.Delete("mbedWinSerial_16466.exe")
-                Assert.NotNull(ClickExpectingMessage(Sub() Handler(f, "LinkLabel1_LinkClicked", New LinkLabelLinkClickedEventArgs(f.LinkLabel1.Links(0)))))
+                Assert.NotNull(ClickExpectingMessage(clickLink))
             End Using
         Finally
             File.Delete("mbedWinSerial_16466.exe")
@@ -218,10 +216,7 @@ Public Class Form3Tests
 
         Public Sub New(port As String, every As String)
             running = Process.Start(New ProcessStartInfo("sh", "microbit " & port & " " & every) With {.UseShellExecute = False})
-            Dim waited = Stopwatch.StartNew()
-            Do Until (File.Exists("pnp-devices.txt") AndAlso File.ReadAllText("pnp-devices.txt").Contains(port)) OrElse waited.ElapsedMilliseconds > 5000
-                Thread.Sleep(50)
-            Loop
+            WaitUntil(Function() File.Exists("pnp-devices.txt") AndAlso File.ReadAllText("pnp-devices.txt").Contains(port))
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -236,6 +231,14 @@ Public Class Form3Tests
         Application.DoEvents()
         Return f
     End Function
+
+    ' Waits up to 5 s for what a helper process does.
+    Private Shared Sub WaitUntil(done As Func(Of Boolean))
+        Dim waited = Stopwatch.StartNew()
+        Do Until done() OrElse waited.ElapsedMilliseconds > 5000
+            Thread.Sleep(50)
+        Loop
+    End Sub
 
     Private Shared Sub Pump(milliseconds As Integer)
         Dim waited = Stopwatch.StartNew()
