@@ -81,7 +81,7 @@ Public Class Form3
                     If pro.Length = 24 Then comPORT = pro.Substring(pro.Length() - 6) ' Ako com port ima 2 znamenke , npr  ( COM11)
                     If pro.Length = 23 Then comPORT = pro.Substring(pro.Length() - 5) ' Ako com port ima 1 znamenku , npr  ( COM9)
 
-                    comPORT = comPORT.Remove(comPORT.Length() - 1, 1) ' Uklanjanje zatvorene zagrade s kraja naziva porta
+                    If pro.Length = 24 Or pro.Length = 23 Then comPORT = comPORT.Remove(comPORT.Length() - 1, 1) ' Uklanjanje zatvorene zagrade s kraja naziva porta
 
                 End If
             Next
@@ -104,6 +104,7 @@ Public Class Form3
         ' x1 stays put between beats, so each tick draws the baseline from x1 out to the new x2.
         ' vrimeCrta has no Interval set, so it ticks at the Timer default of 100 ms.
         myGraphics.DrawLine(p, x1, y1, x2, y2)
+        p.Dispose()
 
         'Kad crta dode do kraja, prozor se brise i crtanje pocinje ispocetka
         If x2 > 1000 Then
@@ -151,14 +152,12 @@ Public Class Form3
                 VrimeS.Enabled = True
                 TimerSekun.Enabled = True
                 vrimeCrta.Enabled = True
+                gumb1.Enabled = False
 
             Else
 
                 MessageBox.Show("Uređaj nije pronađen ili upravljački program nije instaliran")
             End If
-
-            ' This runs whether or not the device was found; only STANI enables the button again.
-            gumb1.Enabled = False
         Catch ex As Exception
             MessageBox.Show("Dogodila se greška, provjerite je li vaš micro:bit spojen sa računalom i kliknite na 'Ponovo provjeri'")
         End Try
@@ -209,7 +208,14 @@ Public Class Form3
 
         ' Timer koji kontrolira da li smo dobili podatak sa serijskog porta
 
-        primljeno = ReceiveSerialData()     'ReceiveSerialData() prima podatak sa serijske, te vraca 'D' ili 'n'
+        Try
+            primljeno = ReceiveSerialData()     'ReceiveSerialData() prima podatak sa serijske, te vraca 'D' ili 'n'
+        Catch ex As Exception
+            ' The port fails when the board is unplugged: measuring stops as STANI stops it.
+            gumb2_Click(sender, e)
+            MessageBox.Show("Dogodila se greška, provjerite je li vaš micro:bit spojen sa računalom i kliknite na 'Ponovo provjeri'")
+            Exit Sub
+        End Try
 
         ' One tick records at most one beat, however much text arrived since the last read, so
         ' messages closer together than the 50 ms VrimeS interval count as one beat.
@@ -283,7 +289,7 @@ Public Class Form3
                     If pro.Length = 24 Then comPORT = pro.Substring(pro.Length() - 6)
                     If pro.Length = 23 Then comPORT = pro.Substring(pro.Length() - 5)
 
-                    comPORT = comPORT.Remove(comPORT.Length() - 1, 1)
+                    If pro.Length = 24 Or pro.Length = 23 Then comPORT = comPORT.Remove(comPORT.Length() - 1, 1)
 
                 End If
             Next
@@ -299,11 +305,11 @@ Public Class Form3
 
     Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         MessageBox.Show("Instalirati ćete upravljački program za micro:Bit računalo. Priključite micro:Bit na računalo , instaliranje programa će se pokrenuti . Kliknite na instaliraj -> nastavi i na kraju na završi ")
-        ' Any failure to start the installer is ignored.
         Try
             'Pokretanje instalacije upravljackog programa
             System.Diagnostics.Process.Start("mbedWinSerial_16466.exe")
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Instalacija upravljačkog programa nije pokrenuta: " & ex.Message)
         End Try
 
     End Sub

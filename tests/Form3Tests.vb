@@ -52,6 +52,12 @@ Public Class Form3Tests
             Assert.StartsWith("Uređaj nije pronađen ili", f.txt1.Text)
             Assert.Equal(0, Field(f, "naden2"))
         End Using
+
+        File.WriteAllLines("pnp-devices.txt", {"mbed Serial Port (COM100)"})
+        Using f = Opened()
+            Assert.Equal("Uređaj je pronađen!", f.txt1.Text)
+            Assert.True(f.Visible)
+        End Using
     End Sub
 
     <Fact>
@@ -114,6 +120,17 @@ Public Class Form3Tests
             Pump(500)
             Assert.Equal("0", f.txtOtk.Text)
             Assert.Equal(0, Field(f, "otkucaja"))
+        End Using
+
+        Dim unplugged As New Board("COM5", "0.2")
+        Using f = Opened()
+            f.CheckBox1.Checked = True
+            f.gumb1.PerformClick()
+            Pump(300)
+            unplugged.Dispose()
+            Assert.StartsWith("Dogodila se greška", ClickExpectingMessage(Sub() Pump(1000)))
+            Assert.False(f.VrimeS.Enabled)
+            Assert.True(f.gumb1.Enabled)
         End Using
     End Sub
 
@@ -179,7 +196,7 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
-    Public Sub Link_ShowsInstructionsThenStartsInstallerAndIgnoresItsAbsence()
+    Public Sub Link_ShowsInstructionsThenStartsInstallerOrReportsItsAbsence()
         File.Delete("installer-ran")
         File.WriteAllText("mbedWinSerial_16466.exe", "#!/bin/sh" & vbLf & "touch installer-ran" & vbLf)
         Process.Start("chmod", "+x mbedWinSerial_16466.exe").WaitForExit()
@@ -260,7 +277,7 @@ Public Class Form3Tests
         GetType(Form3).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, If(e, EventArgs.Empty)})
     End Sub
 
-    ' Clicks, closes the message box that the click opens and returns its text (Nothing if none).
+    ' Clicks, closes each message box that the click opens and returns the last one's text (Nothing if none).
     Private Shared Function ClickExpectingMessage(button As Button) As String
         Return ClickExpectingMessage(Sub() button.PerformClick())
     End Function
@@ -271,7 +288,6 @@ Public Class Form3Tests
         AddHandler closer.Tick, Sub()
                                     For Each open As Form In Application.OpenForms
                                         If TypeOf open IsNot Form3 Then
-                                            closer.Stop()
                                             text = open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)
                                             open.Close()
                                             Exit For
