@@ -37,7 +37,7 @@ Partial Class Form3
         Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Panel6 = New System.Windows.Forms.Panel()
-        Me.LabelBMP = New System.Windows.Forms.Label()
+        Me.LabelBPM = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.Panel5 = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
@@ -170,23 +170,23 @@ Partial Class Form3
         'Panel6
         '
         Me.Panel6.BackColor = System.Drawing.SystemColors.InactiveBorder
-        Me.Panel6.Controls.Add(Me.LabelBMP)
+        Me.Panel6.Controls.Add(Me.LabelBPM)
         Me.Panel6.Controls.Add(Me.Label8)
         Me.Panel6.Location = New System.Drawing.Point(402, 10)
         Me.Panel6.Name = "Panel6"
         Me.Panel6.Size = New System.Drawing.Size(198, 59)
         Me.Panel6.TabIndex = 15
         '
-        'LabelBMP
+        'LabelBPM
         '
-        Me.LabelBMP.AutoSize = True
-        Me.LabelBMP.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
-        Me.LabelBMP.ForeColor = System.Drawing.Color.DarkSlateGray
-        Me.LabelBMP.Location = New System.Drawing.Point(87, 30)
-        Me.LabelBMP.Name = "LabelBMP"
-        Me.LabelBMP.Size = New System.Drawing.Size(20, 24)
-        Me.LabelBMP.TabIndex = 5
-        Me.LabelBMP.Text = "0"
+        Me.LabelBPM.AutoSize = True
+        Me.LabelBPM.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
+        Me.LabelBPM.ForeColor = System.Drawing.Color.DarkSlateGray
+        Me.LabelBPM.Location = New System.Drawing.Point(87, 30)
+        Me.LabelBPM.Name = "LabelBPM"
+        Me.LabelBPM.Size = New System.Drawing.Size(20, 24)
+        Me.LabelBPM.TabIndex = 5
+        Me.LabelBPM.Text = "0"
         '
         'Label8
         '
@@ -401,7 +401,7 @@ Partial Class Form3
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
     Friend WithEvents Panel6 As System.Windows.Forms.Panel
-    Friend WithEvents LabelBMP As System.Windows.Forms.Label
+    Friend WithEvents LabelBPM As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
 
 End Class

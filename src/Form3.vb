@@ -27,7 +27,7 @@ Public Class Form3
 
     Dim POKRENUTO As Integer    'Znaci da li je pokrenuto iscrtavanje ( 0 -nije, 1- jeste)
     Dim slika As Image
-    Dim BMP As Integer
+    Dim BPM As Integer
 
     Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
@@ -36,7 +36,7 @@ Public Class Form3
         otkucaja = 0      ' Postavljanje pocetnog stanja svih varijabli 
         POKRENUTO = 0
         sekunde = 0
-        BMP = 0
+        BPM = 0
         tsec.Text = sekunde
 
         slika = My.Resources.beat30
@@ -236,11 +236,11 @@ Public Class Form3
         sekunde = sekunde + 1
         tsec.Text = sekunde
 
-        ' Both counters are Integer, so / gives a Double that is rounded when stored in BMP. For
+        ' Both counters are Integer, so / gives a Double that is rounded when stored in BPM. For
         ' example, 7 beats in 5 s gives 7 / 5 * 60 = 84. sekunde is raised before this line, so
         ' the divisor is at least 1.
-        BMP = otkucaja / sekunde * 60
-        LabelBMP.Text = BMP
+        BPM = otkucaja / sekunde * 60
+        LabelBPM.Text = BPM
     End Sub
 
     Private Sub gumb2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gumb2.Click

@@ -25,7 +25,7 @@ Public Class Form3Tests
                                    check.Stop()
                                    Dim f = CType(app.OpenForms(0), Form3)
                                    shown = String.Join(" ", f.Text, f.Icon IsNot Nothing, f.PictureBox1.Image IsNot Nothing,
-                                                       f.Gumb3.Image IsNot Nothing, f.txtOtk.Text, f.tsec.Text, f.LabelBMP.Text)
+                                                       f.Gumb3.Image IsNot Nothing, f.txtOtk.Text, f.tsec.Text, f.LabelBPM.Text)
                                    f.Close()
                                End Sub
         check.Start()
@@ -174,7 +174,7 @@ Public Class Form3Tests
                 Handler(f, "TimerSekun_Tick")
             Next
             Assert.Equal("5", f.tsec.Text)
-            Assert.Equal("84", f.LabelBMP.Text)
+            Assert.Equal("84", f.LabelBPM.Text)
         End Using
     End Sub
 
